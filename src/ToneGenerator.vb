@@ -165,6 +165,21 @@ Module ToneGenerator
         Next
     End Sub
 
+    ' Miksri helitugevus (testitoon) protsentides
+    Public Sub SetVolume(protsent As Integer, device As Short)
+        Dim d As Mixer = New Mixer(device)
+
+        For Each destination As MixerLine In d.Destinations
+            For Each control As MixerControl In destination.Controls
+                If control.ControlType = MixerControlType.Volume Then
+                    vc = TryCast(control, UnsignedMixerControl)
+                    vc.Percent = protsent
+                    Return
+                End If
+            Next
+        Next
+    End Sub
+
     '////////////////////////////////////////////////////////////////////////////////
     Sub play_stop(ByVal PlayDevice As Short)
 
