@@ -70,7 +70,7 @@ Module AudioRecorder
     ''' <summary>
     ''' Interpolates at a fractional position from up to 11 samples on each side. For 10.25, i is 10
     ''' and s is 0.25, so index 10 is weighted by sinc(-0.25) and index 11 by sinc(0.75). Index 0
-    ''' never contributes, and i+11 must not exceed 65535.
+    ''' counts too, and i+11 must not exceed 65535.
     ''' </summary>
     Function get_sample(ByVal kanal As Integer, ByVal v22rtus As Single) As Integer
         Dim s As Object
@@ -81,7 +81,7 @@ Module AudioRecorder
 
 
         For k = 0 To 10
-            If i - k > 0 Then mean = mean + _
+            If i - k >= 0 Then mean = mean + _
                 sampdata(kanal, i - k) * matemaatika.sinc(-s - k)
             mean = mean + sampdata(kanal, i + k + 1) * matemaatika.sinc(k + 1 - s)
         Next
@@ -156,9 +156,9 @@ Module AudioRecorder
                    (CType((CType(wbuffer(j + 3), Short) << 8), Short) _
                    Or CType(wbuffer(j + 2), Short))
 
-                ' Frame 0 of channel 1 is never written. With devok, channel 1 is stored one index
-                ' earlier than channel 0.
-                If j > skan Then
+                ' With devok, channel 1 is stored one index earlier than channel 0, and its frame 0,
+                ' which would land before index 0, is skipped.
+                If j / 4 - skan >= 0 Then
                     sampdata(1, j / 4 - skan) = samp
                 End If
 

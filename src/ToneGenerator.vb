@@ -205,7 +205,7 @@ Module ToneGenerator
     End Sub
     ' ///////////////////////////////////////////////////////////////////////////////
     Sub start()
-
+        wave_position = 0
     End Sub
 
 
