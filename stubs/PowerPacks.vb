@@ -16,7 +16,6 @@ Namespace Microsoft.VisualBasic.PowerPacks
         Public Property Name As String
 
         Friend MustOverride Sub Draw(ByVal g As Graphics)
-        Friend MustOverride Sub Scale(ByVal factor As SizeF, ByVal specified As BoundsSpecified)
 
         Protected Sub Redraw()
             If Container IsNot Nothing Then Container.Invalidate()
@@ -51,15 +50,6 @@ Namespace Microsoft.VisualBasic.PowerPacks
             End If
             g.DrawRectangle(Pens.Black, r)
         End Sub
-
-        Friend Overrides Sub Scale(ByVal factor As SizeF, ByVal specified As BoundsSpecified)
-            If (specified And BoundsSpecified.Location) <> 0 Then
-                Location = New Point(CInt(Location.X * factor.Width), CInt(Location.Y * factor.Height))
-            End If
-            If (specified And BoundsSpecified.Size) <> 0 Then
-                Size = New Size(CInt(Size.Width * factor.Width), CInt(Size.Height * factor.Height))
-            End If
-        End Sub
     End Class
 
     Public Class ShapeCollection
@@ -86,16 +76,6 @@ Namespace Microsoft.VisualBasic.PowerPacks
 
         Public Sub New()
             Shapes = New ShapeCollection(Me)
-        End Sub
-
-        ''' <summary>
-        ''' The shapes scale with the container, as the form's automatic scaling asks.
-        ''' </summary>
-        Protected Overrides Sub ScaleControl(ByVal factor As SizeF, ByVal specified As BoundsSpecified)
-            MyBase.ScaleControl(factor, specified)
-            For Each s As Shape In Shapes.Items
-                s.Scale(factor, specified)
-            Next
         End Sub
 
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
