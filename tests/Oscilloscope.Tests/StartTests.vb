@@ -58,16 +58,10 @@ Partial Public Class JobTests
     Sub Job14_CloseStopsTheScopeTheRecordingAndThePlaybackAndEndsTheProgram()
         Dim scope As Windows.Forms.Timer = Window.Timer1
         Window.BeginInvoke(New Action(AddressOf Window.Close))
-        ' The recording's "stop" message, answered again should the answer come before the box waits for it.
+        ' The recording's "stop" message, answered.
         Dim box As Form = WaitForForm(Window)
-        For i = 1 To 25
-            If Ended.WaitOne(200) Then Exit For
-            Try
-                box.Invoke(New Action(Sub() box.Controls.OfType(Of Button)().Single().PerformClick()))
-            Catch ex As InvalidOperationException
-            End Try
-        Next
-        Assert.True(Ended.WaitOne(0))
+        box.Invoke(New Action(Sub() box.Controls.OfType(Of Button)().Single().PerformClick()))
+        Assert.True(Ended.WaitOne(5000))
         Assert.False(scope.Enabled)
         ' Nothing plays the tone any more: what is queued stays.
         Dim tone(4409) As Byte
