@@ -146,14 +146,21 @@ Friend Module Program
     End Function
 
     ''' <summary>
+    ''' What the read finds after the scope has sampled once.
+    ''' </summary>
+    Friend Function Sampled(Of T)(ByVal read As Func(Of T)) As T
+        Return Run(Function()
+                       Window.sample(0)
+                       Return read()
+                   End Function)
+    End Function
+
+    ''' <summary>
     ''' The two readings after the scope samples in the given mode.
     ''' </summary>
     Friend Function Readings(ByVal mode As RadioButton) As String
-        Return Run(Function()
-                       mode.Checked = True
-                       Window.sample(0)
-                       Return ReadingsNow()
-                   End Function)
+        Run(Sub() mode.Checked = True)
+        Return Sampled(AddressOf ReadingsNow)
     End Function
 
     ''' <summary>

@@ -77,10 +77,7 @@ Partial Public Class JobTests
 
     <Fact>
     Sub Job08_PlusAndMinusChangeTheWindowAndTheTimeLabel()
-        Dim label = Function() Run(Function()
-                                       Window.sample(0)
-                                       Return Window.x_sagedus & Window.TimeScaleLabel.Text
-                                   End Function)
+        Dim label = Function() Sampled(Function() Window.x_sagedus & Window.TimeScaleLabel.Text)
         Press(Window.aegpluss)
         Assert.Equal("300 111.11 us/div", label())
         Press(Window.DecreaseButton)
@@ -98,10 +95,7 @@ Partial Public Class JobTests
 
     <Fact>
     Sub Job09_AutoFollowsTheGeneratorAndZoomShows1To6Periods()
-        Dim state = Function() Run(Function()
-                                       Window.sample(0)
-                                       Return String.Join(" ", Math.Round(Window.x_sagedus, 2), Window.zoom1.Enabled, Window.DecreaseButton.Enabled, Window.aegpluss.Enabled)
-                                   End Function)
+        Dim state = Function() Sampled(Function() String.Join(" ", Math.Round(Window.x_sagedus, 2), Window.zoom1.Enabled, Window.DecreaseButton.Enabled, Window.aegpluss.Enabled))
         Run(Sub() Window.autonupp.Checked = True)
         Assert.Equal("333.33 True False False", state())
         For Each z In {(Window.zoom1, "1000"), (Window.zoom2, "500"), (Window.zoom4, "166.67"), (Window.zoom3, "333.33")}
@@ -129,10 +123,7 @@ Partial Public Class JobTests
             Slide(Window.skaala2, s.Item1)
             Assert.Equal({CSng(s.Item2), CSng(s.Item2)}, AudioRecorder.attenuation)
             Dim shown As String = " " & s.Item3 & "mV/div"
-            Assert.Equal(shown & "|" & shown, Run(Function()
-                                                      Window.sample(0)
-                                                      Return Window.Channel1ScaleLabel.Text & "|" & Window.Channel2ScaleLabel.Text
-                                                  End Function))
+            Assert.Equal(shown & "|" & shown, Sampled(Function() Window.Channel1ScaleLabel.Text & "|" & Window.Channel2ScaleLabel.Text))
         Next
         Dim height = Function(position As Integer)
                          Slide(Window.skaala2, position)
