@@ -164,6 +164,16 @@ Friend Module Program
     End Function
 
     ''' <summary>
+    ''' No trigger, and a window of 400 samples: one sample a point, from sample 0.
+    ''' </summary>
+    Friend Sub FreeRun()
+        Run(Sub()
+                Window.trigger1.Checked = False
+                Window.x_sagedus = 120
+            End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Back to the scope's settings at start: running, trigger on CH1, RMS, x1, 50 on both sliders.
     ''' </summary>
     Friend Sub Restore()

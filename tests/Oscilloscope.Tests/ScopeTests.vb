@@ -29,10 +29,7 @@ Partial Public Class JobTests
     <Fact>
     Sub Job06_ReadingsAreMillivoltsBelow1000AndVoltsFrom1000And776MillivoltsIs0Dbm()
         ' CH1 a square of 776 mV, CH2 a steady 1550 mV (3.1 a millivolt), over a 400-sample window in free run.
-        Run(Sub()
-                Window.trigger1.Checked = False
-                Window.x_sagedus = 120
-            End Sub)
+        FreeRun()
         Capture(Function(k, j) If(k = 0, If(j Mod 2 = 0, 776, -776), 1550) * 3.1)
         ' 401 points over 400 give the RMS and average a little more.
         Assert.Equal(" 777 mV | 1.55 V ", Readings(Window.rmsnupp))
@@ -56,10 +53,7 @@ Partial Public Class JobTests
 
     <Fact>
     Sub Job07_AQuarterPeriodReadsThroughNoiseAndAJumpShowsDash()
-        Run(Sub()
-                Window.trigger1.Checked = False
-                Window.x_sagedus = 120
-            End Sub)
+        FreeRun()
         ' Four periods of 100 samples with noise of 8 either way about the mean, CH2 a quarter period behind.
         Dim shift As Integer = 25
         Dim shown = Function() Run(Function()
