@@ -1,10 +1,10 @@
 Module matemaatika
-    Const PI As Double = 3.141519265359
+    Const PI As Double = 3.14159265358979
 
     Private Function Modulo(ByVal Quotient As Double, ByVal Divisor As Double) As Double
-        ' Truncates toward zero, so the result keeps the sign of Quotient: Modulo(-1, 4) is -1,
-        ' not 3. A Divisor of 0 gives NaN.
-        Return Quotient - Fix(Quotient / Divisor) * Divisor
+        ' Rounds the quotient down, so the result keeps the sign of Divisor: Modulo(-1, 4) is 3,
+        ' not -1. A Divisor of 0 gives NaN.
+        Return Quotient - Math.Floor(Quotient / Divisor) * Divisor
     End Function
 
     Function Sawtooth(ByVal time As Double, _
@@ -24,9 +24,9 @@ Module matemaatika
                       ByVal period As Double, _
                       ByVal maxamplitude As Double) As Double
 
-        Return IIf(Modulo(time + phaseshift, period) > 0.5 * period, 1, -1) * _
+        Return IIf(Modulo(time + phaseshift, period) >= 0.5 * period, 1, -1) * _
                 maxamplitude * _
-                (Modulo(2 * time + phaseshift, period) * 2 / period - 1) + _
+                (Modulo(2 * (time + phaseshift), period) * 2 / period - 1) + _
                 baselineoffset
     End Function
 

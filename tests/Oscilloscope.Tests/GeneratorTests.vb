@@ -111,14 +111,17 @@ Partial Public Class JobTests
         Assert.Equal(-0.5, matemaatika.Sawtooth(1, 0, 0, 4, 1), 9)
         Assert.Equal(0.5, matemaatika.Sawtooth(7, 0, 0, 4, 1), 9)
         Assert.Equal(-0.75, matemaatika.Sawtooth(0, 1, 0.25, 4, 2), 9)
-        ' The triangle falls from 1 to -1 over the first half and rises back over the second.
-        Assert.Equal({1, 0, -0.5, -0.5, 0}, {0, 1, 1.5, 2.5, 3}.Select(Function(t) matemaatika.Triangle(t, 0, 0, 4, 1)))
+        Assert.Equal(0.5, matemaatika.Sawtooth(0, -1, 0, 4, 1), 9)
+        ' The triangle falls from 1 to -1 over the first half and rises back over the second; a phase shift moves it.
+        Assert.Equal({1, 0, -0.5, -1, -0.5, 0}, {0, 1, 1.5, 2, 2.5, 3}.Select(Function(t) matemaatika.Triangle(t, 0, 0, 4, 1)))
+        Assert.Equal({0, -1, 0, 1, 0.5}, {0, 1, 2, 3, -0.5}.Select(Function(t) matemaatika.Triangle(t, 1, 0, 4, 1)))
         ' The square is n sin(x) cut at 1 and -1.
         Assert.Equal(1.0, CDbl(matemaatika.square(Math.PI / 2, 2)))
         Assert.Equal(-1.0, CDbl(matemaatika.square(-Math.PI / 2, 2)))
         Assert.Equal(0.5, CDbl(matemaatika.square(Math.PI / 6, 1)), 9)
         ' sinc is 1 at 0, where the formula would be 0/0.
         Assert.Equal(1.0, CDbl(matemaatika.sinc(0)))
-        Assert.Equal(0.6366, CDbl(matemaatika.sinc(0.5)), 4)
+        Assert.Equal(2 / Math.PI, CDbl(matemaatika.sinc(0.5)), 12)
+        Assert.Equal(0.0, CDbl(matemaatika.sinc(3)), 12)
     End Sub
 End Class
