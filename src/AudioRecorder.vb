@@ -3,7 +3,7 @@ Imports NAudio.Mixer
 Imports System.Math
 
 Module AudioRecorder
-    Const PI As Double = 3.141519265359
+    Const PI As Double = 3.14159265358979
 
     Public Const samprate As Integer = 48000
     Public Const sampaeg As Integer = 150

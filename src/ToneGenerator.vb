@@ -10,7 +10,7 @@ Module ToneGenerator
     Private wave_position As Long
     Private volumeControl As UnsignedMixerControl
     Public Const samprate = 44100
-    Private Const PI As Double = 3.141519265359
+    Private Const PI As Double = 3.14159265358979
     Public Const maxamp = 10000
     Private Property vc As NAudio.Mixer.UnsignedMixerControl
     Private Property puhvrisbaite As Integer
@@ -51,7 +51,7 @@ Module ToneGenerator
 
             ' avada silmus uuesti
             If (eel_data < 0 And koor = 0) Then
-                wave_position = 0
+                wave_position = 1
             End If
             ' eel_data always holds the sine value, so the restart follows the sine whatever shape
             ' is chosen.

@@ -93,15 +93,14 @@ Partial Public Class JobTests
                                        Click(Window.Generaator1.siinuskast)
                                        ToneGenerator.sineWaveProvider.ClearBuffer()
                                        ToneGenerator.taidapuhver()
-                                       Dim first(87) As Byte
+                                       Dim first(1999) As Byte
                                        ToneGenerator.sineWaveProvider.Read(first, 0, first.Length)
                                        Return first
                                    End Function)
-        ' One period of the 1 kHz sine from phase 0, a sample in two bytes with the low byte first. The wave's own
-        ' restart at a zero after a negative sample may give the first 0 twice.
-        Dim skip As Integer = If(BitConverter.ToInt16(played, 2) = 0, 1, 0)
-        For n = 0 To 42
-            Assert.InRange(BitConverter.ToInt16(played, 2 * (n + skip)) - 10000 * Math.Sin(2 * Math.PI * n / 44.1), -3, 3)
+        ' The 1 kHz sine from phase 0, a sample in two bytes with the low byte first, through the wave's own
+        ' restart at the zero after ten periods, at sample 441.
+        For n = 0 To 999
+            Assert.InRange(BitConverter.ToInt16(played, 2 * n) - 10000 * Math.Sin(2 * Math.PI * n / 44.1), -3, 3)
         Next
     End Sub
 
