@@ -94,7 +94,7 @@ Friend Module Program
 
     ''' <summary>
     ''' The frequency that the scope's input holds, from the rising zero crossings in one 150 ms buffer, once it
-    ''' is within 20 Hz of the given one.
+    ''' is within 1 % of the given one.
     ''' </summary>
     Friend Function Heard(ByVal kanal As Integer, ByVal hertz As Double) As Double
         Return Awaited(Function() Run(Function()
@@ -103,7 +103,7 @@ Friend Module Program
                                               If AudioRecorder.sampdata(kanal, i - 1) < 0 And AudioRecorder.sampdata(kanal, i) >= 0 Then n += 1
                                           Next
                                           Return n / 0.15
-                                      End Function), Function(f) Math.Abs(f - hertz) < 20)
+                                      End Function), Function(f) Math.Abs(f - hertz) < hertz / 100)
     End Function
 
     ''' <summary>
