@@ -64,7 +64,7 @@ Module AudioRecorder
         waveInDevice = Nothing
     End Sub
 
-    Public Const GetMaxNumSamples As Integer = 400
+    Public Const MaxNumSamples As Integer = 400
     Public Const AttenuationRange As Integer = 200
 
     ''' <summary>

@@ -155,7 +155,7 @@ Public Class Peavorm
         For k = 0 To 1
             ' Index 0 is never set and stays False. Each sample keeps the previous state until it
             ' goes past mean plus or minus the band.
-            For i = 1 To 400
+            For i = 1 To AudioRecorder.MaxNumSamples
                 hystereesilipp(k, i) = hystereesilipp(k, i - 1)
                 If yosc(k, i) - avg(k) > hyst(k) Then
                     hystereesilipp(k, i) = True
@@ -180,7 +180,7 @@ Public Class Peavorm
                 Exit Do
             End If
             k += 1
-            If k >= 400 Then Exit Do
+            If k >= AudioRecorder.MaxNumSamples Then Exit Do
         Loop
         ' leiame up edge nr 2 kanalis 0
         k = Ts + 1
@@ -190,7 +190,7 @@ Public Class Peavorm
                 Exit Do
             End If
             k += 1
-            If k >= 400 Then Exit Do
+            If k >= AudioRecorder.MaxNumSamples Then Exit Do
         Loop
 
         ' The channel 1 edge is searched from Ts onward, so it lies at or after the channel 0
@@ -203,7 +203,7 @@ Public Class Peavorm
                 Exit Do
             End If
             k += 1
-            If k >= 400 Then Exit Do
+            If k >= AudioRecorder.MaxNumSamples Then Exit Do
         Loop
 
         ' leiame jargmise up edge kanalis 1
@@ -214,7 +214,7 @@ Public Class Peavorm
                 Exit Do
             End If
             k += 1
-            If k >= 400 Then Exit Do
+            If k >= AudioRecorder.MaxNumSamples Then Exit Do
         Loop
         'arvutame faasi
 
@@ -262,14 +262,14 @@ Public Class Peavorm
         ptp = vkeskmine - vminimaalne
         udfi = 0
         rootmainyvar = 0
-        For ss = 0 To 400
+        For ss = 0 To AudioRecorder.MaxNumSamples
             current = meas(ss) - vptpvar
             udfi += (current * current)
             rootmainyvar += Math.Abs(current)
         Next
 
-        vrms = Math.Sqrt(udfi / 400)
-        vavg = rootmainyvar / 400
+        vrms = Math.Sqrt(udfi / AudioRecorder.MaxNumSamples)
+        vavg = rootmainyvar / AudioRecorder.MaxNumSamples
 
         If vrms > 0 Then
             vdb = vrms / 776
@@ -324,10 +324,10 @@ Public Class Peavorm
         ' In auto mode the window covers perioode periods of the generator tone at 48000
         ' samples/s. For example, 1000 Hz with perioode 3 gives 144 samples and x_sagedus 333.3.
         If ossauto Then
-            linstep = perioode * 48000 / ToneGenerator.sagedus
+            linstep = perioode * AudioRecorder.samprate / ToneGenerator.sagedus
             x_sagedus = ToneGenerator.sagedus / perioode
         Else
-            linstep = 48000 / x_sagedus
+            linstep = AudioRecorder.samprate / x_sagedus
         End If
 
         ' timecalc divides by xjooni and yjooni. refresh_osc_picture sets these, and it runs after
@@ -336,7 +336,7 @@ Public Class Peavorm
         ' This is the sample step per plotted point. Below 1 (144/400 = 0.36) the reading goes
         ' through get_sample with a fractional index; otherwise sampdata is read at the whole
         ' index.
-        i = linstep / 400
+        i = linstep / AudioRecorder.MaxNumSamples
         vvar = 0
         trigalarm.BackColor = Color.LightGray
         If triggerchannel > 0 Then
@@ -361,7 +361,7 @@ Public Class Peavorm
         ' koik kanalid
         For kanal = 0 To 1
             jrms = 0.0
-            For j = 0 To 400
+            For j = 0 To AudioRecorder.MaxNumSamples
                 If i < 1 Then
                     yosc(kanal, j) = AudioRecorder.get_sample(kanal, vvar + (j * i)) / AudioRecorder.attenuation(kanal)
                 Else
@@ -369,20 +369,20 @@ Public Class Peavorm
                 End If
                 If yosc(kanal, j) > max(kanal) Then max(kanal) = yosc(kanal, j)
                 If yosc(kanal, j) < min(kanal) Then min(kanal) = yosc(kanal, j)
-                ' Dividing by 3.1 turns the level into the mV figure shown in the labels.
-                jrms = jrms + ((yosc(kanal, j) * AudioRecorder.attenuation(kanal)) / 3.1!)
+                ' Dividing by VoltageCoefficient turns the level into the mV figure shown in the labels.
+                jrms = jrms + ((yosc(kanal, j) * AudioRecorder.attenuation(kanal)) / AudioRecorder.VoltageCoefficient)
             Next
             voltaavg(kanal) = jrms / 401
-            voltptp(kanal) = ((max(kanal) - min(kanal)) * AudioRecorder.attenuation(kanal)) / 3.1!
+            voltptp(kanal) = ((max(kanal) - min(kanal)) * AudioRecorder.attenuation(kanal)) / AudioRecorder.VoltageCoefficient
             vrms3 = 0
             vavg3 = 0
-            For j = 0 To 400
-                vvar2 = ((yosc(kanal, j) * AudioRecorder.attenuation(kanal)) / 3.1!)
+            For j = 0 To AudioRecorder.MaxNumSamples
+                vvar2 = ((yosc(kanal, j) * AudioRecorder.attenuation(kanal)) / AudioRecorder.VoltageCoefficient)
                 vrms3 = vrms3 + (vvar2 * vvar2)
                 vavg3 = vavg3 + Math.Abs(vvar2)
             Next
-            voltarms(kanal) = Math.Sqrt(vrms3 / 400)
-            voltaavg(kanal) = vavg3 / 400
+            voltarms(kanal) = Math.Sqrt(vrms3 / AudioRecorder.MaxNumSamples)
+            voltaavg(kanal) = vavg3 / AudioRecorder.MaxNumSamples
 
             ' The dB figure is 0 when rms equals 776. For example, 77.6 gives -20. A zero rms
             ' leaves voltdb at 0.
@@ -427,7 +427,7 @@ Public Class Peavorm
 
         ' The window is param samples at 48000/s, spread over xjooni-1 divisions. For example, 144
         ' samples on 30 divisions give 0.1 ms, which is shown as 100 us/div.
-        xscale_v = 1000 * param / 48000 / (xjooni - 1)
+        xscale_v = 1000 * param / AudioRecorder.samprate / (xjooni - 1)
         If xscale_v > 1 Then    ' pyykide kauguse arvutamine
             xscale_v = Math.Round(xscale_v, 2)
             strunit = " ms/div"
@@ -518,7 +518,7 @@ Public Class Peavorm
                 newx = x
                 ' Spreads samples 0 to 400 across the width. For example, x=303 at width 607 maps
                 ' to sample 200.
-                mcounter = x * (400 - p) / Xmax
+                mcounter = x * (AudioRecorder.MaxNumSamples - p) / Xmax
                 ' Clips in place in yosc, even for a hidden channel. Once a point clips, that
                 ' channel's trace stays red to its end.
                 If yosc(yp, CInt(mcounter + p)) > 153.8986 Then
@@ -795,11 +795,11 @@ Public Class Peavorm
     Private Sub skaala1_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles skaala1.Scroll
         ' The slider range 1 to 7 gives attenuation 200 down to 2. The default value 3 gives 50. A
         ' smaller attenuation draws the trace taller.
-        AudioRecorder.attenuation(0) = 200 * attcalc(skaala1.Value)
+        AudioRecorder.attenuation(0) = AudioRecorder.AttenuationRange * attcalc(skaala1.Value)
     End Sub
 
     Private Sub skaala2_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles skaala2.Scroll
-        AudioRecorder.attenuation(1) = 200 * attcalc(skaala2.Value)
+        AudioRecorder.attenuation(1) = AudioRecorder.AttenuationRange * attcalc(skaala2.Value)
     End Sub
     Private Function attcalc(ByVal p As Integer)
         ' Any value outside 1 to 7 gives 1.

@@ -46,7 +46,7 @@ Module ToneGenerator
         ' pikkus must stay at or below 32768, because each sample takes two bytes of outBuff.
         For i = 0 To (pikkus - 1)
 
-            koor = amplituud * 10000 * Math.Sin(2 * PI * wave_position * dt)
+            koor = amplituud * maxamp * Math.Sin(2 * PI * wave_position * dt)
             wave_position += 1
 
             ' avada silmus uuesti
@@ -57,9 +57,9 @@ Module ToneGenerator
             ' is chosen.
             eel_data = koor
             ' kujundid
-            If (WaveShape = 1) Then koor = amplituud * 10000 * square(2 * PI * wave_position * dt, Fc)
-            If (WaveShape = 2) Then koor = amplituud * 10000 * Triangle(2 * PI * wave_position * dt, 0, 0, 2 * PI, 1)
-            If (WaveShape = 3) Then koor = amplituud * 10000 * Sawtooth(2 * PI * wave_position * dt, 0, 0, 2 * PI, 1)
+            If (WaveShape = 1) Then koor = amplituud * maxamp * square(2 * PI * wave_position * dt, Fc)
+            If (WaveShape = 2) Then koor = amplituud * maxamp * Triangle(2 * PI * wave_position * dt, 0, 0, 2 * PI, 1)
+            If (WaveShape = 3) Then koor = amplituud * maxamp * Sawtooth(2 * PI * wave_position * dt, 0, 0, 2 * PI, 1)
 
             ' Splits the sample into 16-bit little-endian bytes, e.g. -300 gives low 212 and high
             ' 254.
