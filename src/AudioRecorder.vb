@@ -93,15 +93,12 @@ Module AudioRecorder
 
     '---------------------------------------------------------
     Public Sub rec_init(ByVal recordingDevice As Integer)
-        Dim index As Integer
-
         waveInDevice = New WaveIn
         Dim recFormat As WaveFormat = New WaveFormat(samprate, 2)
         Dim inputLine As MixerLine
 
         ' initialize microphone recording
         waveInDevice.DeviceNumber = recordingDevice
-        index = waveInDevice.DeviceNumber
 
         waveInDevice.BufferMilliseconds = sampaeg
         inputLine = waveInDevice.GetMixerLine
@@ -135,11 +132,9 @@ Module AudioRecorder
     '---------------------------------------------------------
     Private Sub waveIn_DataAvailable(ByVal sender As Object, ByVal e As WaveInEventArgs)
 
-        Dim kan As Integer = 0
         Dim skan As Integer = 1
         If devok = False Then skan = 0
         Dim wbuffer As Byte() = e.Buffer
-        Dim wbytes As Integer = e.BytesRecorded
 
         ' While holdnupp is checked, incoming buffers are dropped, so sampdata keeps the last
         ' captured frames.
@@ -149,12 +144,10 @@ Module AudioRecorder
             ' Each frame is 4 bytes: left then right, each 16-bit with the low byte first.
             For j = 0 To e.BytesRecorded - 1 Step 4
                 Dim samp As Short = _
-                    (CType((CType(wbuffer(j + 1), Short) << 8), Short) _
-                    Or CType(wbuffer(j), Short))
+                    (CType(wbuffer(j + 1), Short) << 8) Or wbuffer(j)
                 sampdata(0, j / 4) = samp
                 samp = _
-                   (CType((CType(wbuffer(j + 3), Short) << 8), Short) _
-                   Or CType(wbuffer(j + 2), Short))
+                   (CType(wbuffer(j + 3), Short) << 8) Or wbuffer(j + 2)
 
                 ' With devok, channel 1 is stored one index earlier than channel 0, and its frame 0,
                 ' which would land before index 0, is skipped.

@@ -586,9 +586,6 @@ Public Class Peavorm
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim ms As Single
-        ms = Date.Now.Millisecond
-
         If RunFlag Then
             sample(0)
             refresh_osc_picture()

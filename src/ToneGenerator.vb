@@ -32,8 +32,6 @@ Module ToneGenerator
 
         ' create  bytearray bigger than one sample
         Dim outBuff(65535) As Byte
-        Dim bufcount As Integer
-        bufcount = 0
 
         i = 0
 
@@ -75,7 +73,7 @@ Module ToneGenerator
 
         ' Lisa puhvrisse
         Try
-            sineWaveProvider.AddSamples(outBuff, bufcount, pikkus * 2)
+            sineWaveProvider.AddSamples(outBuff, 0, pikkus * 2)
             puhvrisbaite = sineWaveProvider.BufferedBytes
             ' Keeps the queue between 20000 and 23000 bytes: above it each chunk loses 2 samples,
             ' below it gains 4, so latency stays steady without underruns.
@@ -86,7 +84,7 @@ Module ToneGenerator
                 pikkus += 4
             End If
 
-            Peavorm.testkast.Text = Val(pikkus)
+            Peavorm.testkast.Text = pikkus
 
 
         Catch ex As Exception
@@ -140,9 +138,6 @@ Module ToneGenerator
     'MIXER
 
     Public Sub maxvolume(device As Short)
-        Dim devnr As Integer
-        devnr = waveout.DeviceNumber
-
         ' Mixer levels are raised only when the Windows major version is below 6.
         If (Environment.OSVersion.Version.Major >= 6) Then
             Return
