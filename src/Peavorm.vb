@@ -139,7 +139,7 @@ Public Class Peavorm
         Dim faas As Single
         Dim Ts As Single
         Dim Te As Single
-        Dim suund As Short
+        Dim te1 As Short
         Dim hyst(1) As Single
         Dim ts1 As Single
         Dim k As Single
@@ -171,7 +171,7 @@ Public Class Peavorm
         Ts = 1
         Te = 1
         ts1 = 1
-        suund = 1
+        te1 = 1
         ' The search starts at 10, so the first few samples cannot give an edge.
         k = 10
         Do
@@ -210,7 +210,7 @@ Public Class Peavorm
         k = ts1 + 1
         Do
             If hystereesilipp(1, k) And Not hystereesilipp(1, k - 1) Then
-                suund = k
+                te1 = k
                 Exit Do
             End If
             k += 1
@@ -218,7 +218,7 @@ Public Class Peavorm
         Loop
         'arvutame faasi
 
-        If Te - Ts <> 0 And suund - ts1 <> 0 Then
+        If Te - Ts <> 0 And te1 - ts1 <> 0 Then
             faas = (ts1 - Ts) / (Te - Ts)
             faas = faas * 360
             If faas > 180 Then faas = -(360 - faas)
@@ -239,11 +239,11 @@ Public Class Peavorm
         Dim ss As Integer
         Dim yscale3 As Single
         Dim vout3 As Single
-        Dim rootmainyvar As Double
-        Dim udfi As Double
+        Dim abssum As Double
+        Dim squaresum As Double
         Dim vminimaalne As Double
+        Dim vmaksimaalne As Double
         Dim vkeskmine As Double
-        Dim vptpvar As Double
         Dim current As Double
         Dim ptp, vrms, vavg, vdb As Single
         Dim meas(3000) As Double
@@ -257,19 +257,19 @@ Public Class Peavorm
         ku(k) = False
         If min(k) < 2 Or max(k) > 253 Then ku(k) = True
         vminimaalne = yscale3 * min(k)
-        vkeskmine = yscale3 * max(k)
-        vptpvar = yscale3 * 128
-        ptp = vkeskmine - vminimaalne
-        udfi = 0
-        rootmainyvar = 0
+        vmaksimaalne = yscale3 * max(k)
+        vkeskmine = yscale3 * 128
+        ptp = vmaksimaalne - vminimaalne
+        squaresum = 0
+        abssum = 0
         For ss = 0 To AudioRecorder.MaxNumSamples
-            current = meas(ss) - vptpvar
-            udfi += (current * current)
-            rootmainyvar += Math.Abs(current)
+            current = meas(ss) - vkeskmine
+            squaresum += (current * current)
+            abssum += Math.Abs(current)
         Next
 
-        vrms = Math.Sqrt(udfi / AudioRecorder.MaxNumSamples)
-        vavg = rootmainyvar / AudioRecorder.MaxNumSamples
+        vrms = Math.Sqrt(squaresum / AudioRecorder.MaxNumSamples)
+        vavg = abssum / AudioRecorder.MaxNumSamples
 
         If vrms > 0 Then
             vdb = vrms / 776
@@ -310,11 +310,11 @@ Public Class Peavorm
         Dim trigpoint As Integer
         Dim jrms As Double
         Dim vrms3, vavg3 As Double
-        Dim vvar As Object
-        Dim indeks As Integer
+        Dim trigstart As Object
+        Dim triglevel As Integer
         Dim currentvoltage As Double
         Dim vvar2 As Double
-        indeks = 0
+        triglevel = 0
         l = 0
         ' Start values outside any sample range, so the first sample always replaces them.
         max(0) = -32768
@@ -337,20 +337,20 @@ Public Class Peavorm
         ' through get_sample with a fractional index; otherwise sampdata is read at the whole
         ' index.
         i = linstep / AudioRecorder.MaxNumSamples
-        vvar = 0
+        trigstart = 0
         trigalarm.BackColor = Color.LightGray
         If triggerchannel > 0 Then
             l = triggerchannel - 1
-            ' Looks for an upward crossing of zero (indeks) on the chosen channel. trigpoint
-            ' starts at 2, so vvar stays 0 only when no crossing is found.
+            ' Looks for an upward crossing of zero (triglevel) on the chosen channel. trigpoint
+            ' starts at 2, so trigstart stays 0 only when no crossing is found.
             For trigpoint = 2 To 300
                 ' otsime kohta, kus signaal lobib trigerdamisnivoo ules
-                If AudioRecorder.get_sample(l, trigpoint - 1) / AudioRecorder.attenuation(l) < indeks And AudioRecorder.get_sample(l, trigpoint) / AudioRecorder.attenuation(l) > indeks Then
-                    vvar = trigpoint
+                If AudioRecorder.get_sample(l, trigpoint - 1) / AudioRecorder.attenuation(l) < triglevel And AudioRecorder.get_sample(l, trigpoint) / AudioRecorder.attenuation(l) > triglevel Then
+                    trigstart = trigpoint
                     Exit For
                 End If
             Next
-            If vvar = 0 Then
+            If trigstart = 0 Then
                 'piisavalt ei olnud valjast
                 trigalarm.BackColor = Color.Red
                 ' Leaves yosc and the readings as they were, so the previous trace is redrawn.
@@ -363,9 +363,9 @@ Public Class Peavorm
             jrms = 0.0
             For j = 0 To AudioRecorder.MaxNumSamples
                 If i < 1 Then
-                    yosc(kanal, j) = AudioRecorder.get_sample(kanal, vvar + (j * i)) / AudioRecorder.attenuation(kanal)
+                    yosc(kanal, j) = AudioRecorder.get_sample(kanal, trigstart + (j * i)) / AudioRecorder.attenuation(kanal)
                 Else
-                    yosc(kanal, j) = AudioRecorder.sampdata(kanal, Int(vvar + (j * i))) / AudioRecorder.attenuation(kanal)
+                    yosc(kanal, j) = AudioRecorder.sampdata(kanal, Int(trigstart + (j * i))) / AudioRecorder.attenuation(kanal)
                 End If
                 If yosc(kanal, j) > max(kanal) Then max(kanal) = yosc(kanal, j)
                 If yosc(kanal, j) < min(kanal) Then min(kanal) = yosc(kanal, j)
